@@ -250,6 +250,7 @@ Public Class frm_monitor_preparo
         ' Assigning "00:00" converts to midnight as a time of day.
         wHorarioLancamento = "00:00"
         wObservacaoProduto = ""
+        wCodInterno = ""
     End Sub
 
     Private Sub bt_produzir_Click(sender As Object, e As EventArgs) Handles bt_produzir.Click
@@ -501,6 +502,7 @@ Public Class frm_monitor_preparo
         lbl_informe.Text = ""
         wHorarioLancamento = "00:00"
         wObservacaoProduto = ""
+        wCodInterno = ""
     End Sub
     Private Sub Capturar_Produto()
         ' Column 6 is the hidden Id_interno column, the key the update statements match on.
