@@ -299,133 +299,137 @@ Public Class frm_monitor_preparo
         dbg_produtos.Rows.Clear()
         dbg_produtos.RowTemplate.Height = 70
         ' WConexao is shared by every method here and must be closed when this runs, since opening
-        ' an open MySqlConnection throws. The reader is closed before the connection.
+        ' an open MySqlConnection throws. The reader is closed before the connection, and the Finally
+        ' closes the connection, with its reader, also when a row cannot be read.
         WConexao.Open()
-        SQL = "select comanda_b_temp.id_referencia, comanda_b_temp.quantidade, comanda_b_temp.descricao_produto,comanda_b_temp.horario_lcto,comanda_b_temp.observacao, comanda_b_temp.id_interno, comanda_b_temp.id_produto, produto.tempo_de_preparo, comanda_b_temp.impresso from comanda_b_temp, produto where comanda_b_temp.impresso <> '" & "Sim" & "' and comanda_b_temp.porta_saida = @porta_saida and comanda_b_temp.pago = '" & "Nao" & "' and comanda_b_temp.id_produto = produto.id_produto order by comanda_b_temp.id_referencia"
-        Dim cmdProdutos As New MySqlCommand(SQL, WConexao)
-        cmdProdutos.Parameters.AddWithValue("@porta_saida", wMonitor)
-        Dim drProdutos As MySqlDataReader = cmdProdutos.ExecuteReader
-        While drProdutos.Read
-            ' This local wMesa hides the form field, so the periodic refresh never changes the
-            ' table captured for the ticket.
-            Dim wMesa As String = drProdutos.GetString(0)
-            Dim wQuantidade As Double = CDbl(drProdutos.GetDecimal(1))
-            Dim wDescricao_produto As String = drProdutos.GetString(2)
-            Dim whorario_lcto As Date = drProdutos.GetString(3)
-            Dim wobservacao As String = drProdutos.GetString(4)
-            Dim wID_Interno As Integer = drProdutos.GetString(5)
-            Dim wId_produto As String = drProdutos.GetString(6)
-            ' tempo_de_preparo is read as text and converted to whole minutes.
-            Dim wTempoPreparo As Integer = drProdutos.GetString(7)
-            Dim wImpresso As String = drProdutos.GetString(8)
-            ' Formatting to HH:mm:ss and converting back keeps only the time of day. The deadline
-            ' and the current time are therefore compared as times on the same default date,
-            ' whatever the launch date was.
-            Dim wHorarioLctoSozinho As Date = Format(whorario_lcto, "HH:mm:ss")
-            ' The deadline is the launch time plus produto.tempo_de_preparo in minutes, e.g.
-            ' 12:40:00 plus 25 gives 13:05:00.
-            Dim wTempoTeste As Date = wHorarioLctoSozinho.AddMinutes(wTempoPreparo)
-            Dim DateTime2Value As DateTime = Format(Now, "HH:mm:ss")
-            Dim DateTime1Value As Date = wTempoTeste
-            Dim wDifSeg As Integer
-            ' Subtracting two Date values gives a TimeSpan. Its TotalSeconds is a Double, and
-            ' storing it in an Integer rounds to the whole second.
-            wDifSeg = (DateTime1Value - DateTime2Value).TotalSeconds  'para capturar o tempo total em segundos
-            ' From here on wDifSeg holds only the size of the gap, so the text shows how far the
-            ' deadline is without telling early from late; the row colour set after the loop
-            ' carries that. The Else branch below runs only when the gap is exactly zero.
-            If wDifSeg < 0 Then
-                wDifSeg = wDifSeg * -1
-            End If
-            Dim TotalSeconds As Long = 0
-            Dim TotalMinutes As Long = 0
-            Dim TotalHours As Long = 0
+        Try
+            SQL = "select comanda_b_temp.id_referencia, comanda_b_temp.quantidade, comanda_b_temp.descricao_produto,comanda_b_temp.horario_lcto,comanda_b_temp.observacao, comanda_b_temp.id_interno, comanda_b_temp.id_produto, produto.tempo_de_preparo, comanda_b_temp.impresso from comanda_b_temp, produto where comanda_b_temp.impresso <> '" & "Sim" & "' and comanda_b_temp.porta_saida = @porta_saida and comanda_b_temp.pago = '" & "Nao" & "' and comanda_b_temp.id_produto = produto.id_produto order by comanda_b_temp.id_referencia"
+            Dim cmdProdutos As New MySqlCommand(SQL, WConexao)
+            cmdProdutos.Parameters.AddWithValue("@porta_saida", wMonitor)
+            Dim drProdutos As MySqlDataReader = cmdProdutos.ExecuteReader
+            While drProdutos.Read
+                ' This local wMesa hides the form field, so the periodic refresh never changes the
+                ' table captured for the ticket.
+                Dim wMesa As String = drProdutos.GetString(0)
+                Dim wQuantidade As Double = CDbl(drProdutos.GetDecimal(1))
+                Dim wDescricao_produto As String = drProdutos.GetString(2)
+                Dim whorario_lcto As Date = drProdutos.GetString(3)
+                Dim wobservacao As String = drProdutos.GetString(4)
+                Dim wID_Interno As Integer = drProdutos.GetString(5)
+                Dim wId_produto As String = drProdutos.GetString(6)
+                ' tempo_de_preparo is read as text and converted to whole minutes.
+                Dim wTempoPreparo As Integer = drProdutos.GetString(7)
+                Dim wImpresso As String = drProdutos.GetString(8)
+                ' Formatting to HH:mm:ss and converting back keeps only the time of day. The deadline
+                ' and the current time are therefore compared as times on the same default date,
+                ' whatever the launch date was.
+                Dim wHorarioLctoSozinho As Date = Format(whorario_lcto, "HH:mm:ss")
+                ' The deadline is the launch time plus produto.tempo_de_preparo in minutes, e.g.
+                ' 12:40:00 plus 25 gives 13:05:00.
+                Dim wTempoTeste As Date = wHorarioLctoSozinho.AddMinutes(wTempoPreparo)
+                Dim DateTime2Value As DateTime = Format(Now, "HH:mm:ss")
+                Dim DateTime1Value As Date = wTempoTeste
+                Dim wDifSeg As Integer
+                ' Subtracting two Date values gives a TimeSpan. Its TotalSeconds is a Double, and
+                ' storing it in an Integer rounds to the whole second.
+                wDifSeg = (DateTime1Value - DateTime2Value).TotalSeconds  'para capturar o tempo total em segundos
+                ' From here on wDifSeg holds only the size of the gap, so the text shows how far the
+                ' deadline is without telling early from late; the row colour set after the loop
+                ' carries that. The Else branch below runs only when the gap is exactly zero.
+                If wDifSeg < 0 Then
+                    wDifSeg = wDifSeg * -1
+                End If
+                Dim TotalSeconds As Long = 0
+                Dim TotalMinutes As Long = 0
+                Dim TotalHours As Long = 0
 
-            Dim seconds As Integer = 0
-            Dim minutes As Integer = 0
-            Dim hours As Integer = 0
-            ' Worked example: a deadline of 13:05:00 seen at 12:50:30 gives 870 seconds, so 30 s,
-            ' 14 min and 0 h, shown as "14:30". 3725 seconds give 5 s, 62 total minutes, 2 min and
-            ' 1 h, shown as "1:02:05". Whole days are dropped by Mod HOURS_IN_DAY.
-            TotalSeconds = wDifSeg
-            seconds = TotalSeconds Mod SECONDS_IN_MINUTE
-            '***************************************************************************
-            ' How many minutes in this number of seconds (complete minutes)
-            '***************************************************************************
-            TotalMinutes = TotalSeconds \ SECONDS_IN_MINUTE
-            minutes = TotalMinutes Mod MINUTES_IN_HOUR
-            '***************************************************************************
-            ' How many hours in this number of minutes (complete hours)
-            '***************************************************************************
-            TotalHours = TotalMinutes \ MINUTES_IN_HOUR
-            hours = TotalHours Mod HOURS_IN_DAY
-            Dim wTempoRestante As String
-            If wDifSeg > 0 Then 'Se o Tempo que falta for positivo
-                If hours > 0 Then
-                    wTempoRestante = hours & ":"
-                Else
-                    wTempoRestante = Nothing
-                End If
-                If minutes > 0 And minutes < 10 Then
-                    wTempoRestante = wTempoRestante & "0" & minutes & ":"
-                Else
-                    If Not minutes < 10 Then
-                        wTempoRestante = wTempoRestante & minutes & ":"
+                Dim seconds As Integer = 0
+                Dim minutes As Integer = 0
+                Dim hours As Integer = 0
+                ' Worked example: a deadline of 13:05:00 seen at 12:50:30 gives 870 seconds, so 30 s,
+                ' 14 min and 0 h, shown as "14:30". 3725 seconds give 5 s, 62 total minutes, 2 min and
+                ' 1 h, shown as "1:02:05". Whole days are dropped by Mod HOURS_IN_DAY.
+                TotalSeconds = wDifSeg
+                seconds = TotalSeconds Mod SECONDS_IN_MINUTE
+                '***************************************************************************
+                ' How many minutes in this number of seconds (complete minutes)
+                '***************************************************************************
+                TotalMinutes = TotalSeconds \ SECONDS_IN_MINUTE
+                minutes = TotalMinutes Mod MINUTES_IN_HOUR
+                '***************************************************************************
+                ' How many hours in this number of minutes (complete hours)
+                '***************************************************************************
+                TotalHours = TotalMinutes \ MINUTES_IN_HOUR
+                hours = TotalHours Mod HOURS_IN_DAY
+                Dim wTempoRestante As String
+                If wDifSeg > 0 Then 'Se o Tempo que falta for positivo
+                    If hours > 0 Then
+                        wTempoRestante = hours & ":"
                     Else
-                        If minutes = 0 Then
-                            wTempoRestante = wTempoRestante & "00" & ":"
+                        wTempoRestante = Nothing
+                    End If
+                    If minutes > 0 And minutes < 10 Then
+                        wTempoRestante = wTempoRestante & "0" & minutes & ":"
+                    Else
+                        If Not minutes < 10 Then
+                            wTempoRestante = wTempoRestante & minutes & ":"
+                        Else
+                            If minutes = 0 Then
+                                wTempoRestante = wTempoRestante & "00" & ":"
+                            End If
+                        End If
+                    End If
+                    If seconds > 0 And seconds < 10 Then
+                        wTempoRestante = wTempoRestante & "0" & seconds
+                    Else
+                        If Not seconds < 10 Then
+                            wTempoRestante = wTempoRestante & seconds
+                        Else
+                            If seconds = 0 Then
+                                wTempoRestante = wTempoRestante & "00"
+                            End If
+                        End If
+                    End If
+                Else 'Tempo de Preparo Positivo
+                    If hours > 0 Then
+                        wTempoRestante = hours & ":"
+                    Else
+                        wTempoRestante = Nothing
+                    End If
+                    If minutes < -10 Then
+                        wTempoRestante = wTempoRestante & "0" & minutes & ":"
+                    Else
+                        If Not minutes < -10 Then
+                            wTempoRestante = wTempoRestante & minutes & ":"
+                        Else
+                            If minutes = 0 Then
+                                wTempoRestante = wTempoRestante & "00" & ":"
+                            End If
+                        End If
+                    End If
+                    If seconds > 0 And seconds < -10 Then
+                        wTempoRestante = wTempoRestante & "0" & seconds
+                    Else
+                        If Not seconds < -10 Then
+                            wTempoRestante = wTempoRestante & seconds
+                        Else
+                            If seconds = 0 Then
+                                wTempoRestante = "00"
+                            End If
                         End If
                     End If
                 End If
-                If seconds > 0 And seconds < 10 Then
-                    wTempoRestante = wTempoRestante & "0" & seconds
-                Else
-                    If Not seconds < 10 Then
-                        wTempoRestante = wTempoRestante & seconds
-                    Else
-                        If seconds = 0 Then
-                            wTempoRestante = wTempoRestante & "00"
-                        End If
-                    End If
-                End If
-            Else 'Tempo de Preparo Positivo
-                If hours > 0 Then
-                    wTempoRestante = hours & ":"
-                Else
-                    wTempoRestante = Nothing
-                End If
-                If minutes < -10 Then
-                    wTempoRestante = wTempoRestante & "0" & minutes & ":"
-                Else
-                    If Not minutes < -10 Then
-                        wTempoRestante = wTempoRestante & minutes & ":"
-                    Else
-                        If minutes = 0 Then
-                            wTempoRestante = wTempoRestante & "00" & ":"
-                        End If
-                    End If
-                End If
-                If seconds > 0 And seconds < -10 Then
-                    wTempoRestante = wTempoRestante & "0" & seconds
-                Else
-                    If Not seconds < -10 Then
-                        wTempoRestante = wTempoRestante & seconds
-                    Else
-                        If seconds = 0 Then
-                            wTempoRestante = "00"
-                        End If
-                    End If
-                End If
-            End If
-            ' The array order must match the designer's column order: 0 mesa, 1 quantidade, 2
-            ' produto, 3 hora, 4 tempo_restante, 5 observacao, 6 Id_interno, 7 IdProduto, 8
-            ' TempoPreparo, 9 Impresso. The colouring loop, the beep timer and Capturar_Produto
-            ' all read cells by these indexes.
-            Dim row2 As String() = New String() {wMesa, wQuantidade, wDescricao_produto, whorario_lcto, wTempoRestante, wobservacao, wID_Interno, wId_produto, wTempoPreparo, wImpresso}
-            dbg_produtos.Rows.Add(row2)
-        End While
-        drProdutos.Close()
-        WConexao.Close()
+                ' The array order must match the designer's column order: 0 mesa, 1 quantidade, 2
+                ' produto, 3 hora, 4 tempo_restante, 5 observacao, 6 Id_interno, 7 IdProduto, 8
+                ' TempoPreparo, 9 Impresso. The colouring loop, the beep timer and Capturar_Produto
+                ' all read cells by these indexes.
+                Dim row2 As String() = New String() {wMesa, wQuantidade, wDescricao_produto, whorario_lcto, wTempoRestante, wobservacao, wID_Interno, wId_produto, wTempoPreparo, wImpresso}
+                dbg_produtos.Rows.Add(row2)
+            End While
+            drProdutos.Close()
+        Finally
+            WConexao.Close()
+        End Try
         Dim wContador As Integer
         For wContador = 0 To dbg_produtos.RowCount - 1
             ' The grid allows user-added rows, so RowCount includes the empty new row. Its Nothing

@@ -46,6 +46,13 @@ Public Class MonitorTests
             Application.DoEvents()
         End While
         Assert.Equal("PIZZA", Linhas().Single().Cells(2).Value)
+        ' A row that cannot be read fails that refresh only: the next one opens the connection again.
+        Dim suco = Pedido("6", "SUCO", "P15", Now)
+        Sql("update comanda_b_temp set horario_lcto = '0000-00-00' where id_interno = @p0", suco)
+        Assert.Throws(Of TargetInvocationException)(Sub() Tecla(Keys.F3))
+        Sql("update comanda_b_temp set horario_lcto = now() where id_interno = @p0", suco)
+        Tecla(Keys.F3)
+        Assert.Equal(2, Linhas().Count)
     End Sub
 
     <Fact>
