@@ -73,11 +73,11 @@ Public Class frm_monitor_preparo
         e.Graphics.DrawString(wObservacaoProduto, DGtb16n, Brushes.Black, 5, 147, New StringFormat())
         Dim wLctoHora, wAgoraHora As String
         Dim wHoraLcto2, wHoraAgora2 As Date
-        wLctoHora = Format(wHorarioLancamento, "HH:mm")
-        wAgoraHora = Format(Now, "HH:mm")
-        ' Elapsed time is taken from HH:mm strings, so seconds are dropped before subtracting. An
-        ' item launched at 12:58:50 and printed at 13:01:10 counts as 13:01 minus 12:58, which is
-        ' 3 minutes.
+        wLctoHora = Format(wHorarioLancamento, "yyyy-MM-dd HH:mm")
+        wAgoraHora = Format(Now, "yyyy-MM-dd HH:mm")
+        ' Elapsed time is taken from date and HH:mm strings, so seconds are dropped before subtracting
+        ' and a count across midnight stays positive. An item launched at 12:58:50 and printed at
+        ' 13:01:10 counts as 13:01 minus 12:58, which is 3 minutes.
         wHoraLcto2 = wLctoHora
         wHoraAgora2 = wAgoraHora
         e.Graphics.DrawString("Tempo Decorrido " & DateDiff(DateInterval.Minute, wHoraLcto2, wHoraAgora2) & " Minutos", DGtb16n, Brushes.Black, 5, 180, New StringFormat())
@@ -320,14 +320,13 @@ Public Class frm_monitor_preparo
                 ' tempo_de_preparo is read as text and converted to whole minutes.
                 Dim wTempoPreparo As Integer = drProdutos.GetString(7)
                 Dim wImpresso As String = drProdutos.GetString(8)
-                ' Formatting to HH:mm:ss and converting back keeps only the time of day. The deadline
-                ' and the current time are therefore compared as times on the same default date,
-                ' whatever the launch date was.
-                Dim wHorarioLctoSozinho As Date = Format(whorario_lcto, "HH:mm:ss")
+                ' The deadline and the current time are compared as full dates, so a deadline that
+                ' falls after midnight is not taken for one earlier in the day.
+                Dim wHorarioLctoSozinho As Date = whorario_lcto
                 ' The deadline is the launch time plus produto.tempo_de_preparo in minutes, e.g.
                 ' 12:40:00 plus 25 gives 13:05:00.
                 Dim wTempoTeste As Date = wHorarioLctoSozinho.AddMinutes(wTempoPreparo)
-                Dim DateTime2Value As DateTime = Format(Now, "HH:mm:ss")
+                Dim DateTime2Value As DateTime = Now
                 Dim DateTime1Value As Date = wTempoTeste
                 Dim wDifSeg As Integer
                 ' Subtracting two Date values gives a TimeSpan. Its TotalSeconds is a Double, and
@@ -438,9 +437,9 @@ Public Class frm_monitor_preparo
             If dbg_produtos.Rows(wContador).Cells(0).Value <> "" Then
                 Dim wImpresso As String = dbg_produtos.Rows(wContador).Cells(9).Value
                 Dim wMensagemTemp As String = dbg_produtos.Rows(wContador).Cells(4).Value
-                Dim whorario_lcto As Date = Format(CDate(dbg_produtos.Rows(wContador).Cells(3).Value), "HH:mm:ss")
+                Dim whorario_lcto As Date = CDate(dbg_produtos.Rows(wContador).Cells(3).Value)
                 Dim wTempoTeste As Date = whorario_lcto.AddMinutes(dbg_produtos.Rows(wContador).Cells(8).Value)
-                Dim wHoraAtual As Date = Format(Now, "HH:mm:ss")
+                Dim wHoraAtual As Date = Now
                 ' The rules run in order and later ones overwrite earlier ones. A waiting item is
                 ' blue and an item in production is orange. Any late item gets red text, and a
                 ' late item still waiting ends white on red. Rows marked Sim never reach here

@@ -104,7 +104,7 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub F4_finishes_the_item_and_prints_the_hand_over_ticket()
-        Dim id = Pedido("4", "PUDIM", "P15", Now.AddMinutes(-5))
+        Dim id = Pedido("4", "PUDIM", "P15", Now.AddDays(-1).AddMinutes(-5))
         Dim antes = Pdfs()
         Abrir()
         Selecionar(0)
@@ -114,7 +114,7 @@ Public Class MonitorTests
         Dim ticket = Tickets(antes).Single()
         Assert.Contains("ENTREGAR 4", ticket)
         Assert.Contains("PUDIM", ticket)
-        Assert.Matches("Tempo Decorrido [56] Minutos", ticket)
+        Assert.Matches("Tempo Decorrido 144[56] Minutos", ticket)
     End Sub
 
     <Fact>
@@ -134,12 +134,13 @@ Public Class MonitorTests
         Pedido("3", "C", "P15", Now, impresso:="Pro")
         Pedido("4", "D", "P0", Now.AddSeconds(-30), impresso:="Pro")
         Pedido("5", "E", "P0", Now.AddSeconds(-30))
+        Pedido("6", "F", "P15", Now.AddDays(-1).AddMinutes(1))
         Abrir()
         Dim lista = Linhas()
         Assert.Matches("^14:(30|29|28)$", lista(0).Cells(4).Value)
         Assert.Matches("^1:02:0[543]$", lista(1).Cells(4).Value)
         Dim cores = lista.Select(Function(l) (l.DefaultCellStyle.ForeColor, l.DefaultCellStyle.BackColor))
-        Assert.Equal({(Color.Blue, Color.White), (Color.Blue, Color.White), (Color.Orange, Color.White), (Color.Red, Color.White), (Color.White, Color.Red)}, cores)
+        Assert.Equal({(Color.Blue, Color.White), (Color.Blue, Color.White), (Color.Orange, Color.White), (Color.Red, Color.White), (Color.White, Color.Red), (Color.White, Color.Red)}, cores)
     End Sub
 
     Private Sub Abrir()
