@@ -119,7 +119,7 @@ Public Class frm_monitor_preparo
                     e.Graphics.DrawString(Mid(wObservacaoProduto, 81, 40), DGtb16n, Brushes.Black, 5, 187, New StringFormat())
                     e.Graphics.DrawString("", DGtb16n, Brushes.Black, 5, 207, New StringFormat())
                 Else
-                    If Len(wObservacaoProduto) >= 120 And Len(wObservacaoProduto) < 160 Then
+                    If Len(wObservacaoProduto) >= 120 Then
                         e.Graphics.DrawString(Mid(wObservacaoProduto, 1, 40), DGtb16n, Brushes.Black, 5, 147, New StringFormat())
                         e.Graphics.DrawString(Mid(wObservacaoProduto, 41, 40), DGtb16n, Brushes.Black, 5, 167, New StringFormat())
                         e.Graphics.DrawString(Mid(wObservacaoProduto, 81, 40), DGtb16n, Brushes.Black, 5, 187, New StringFormat())
