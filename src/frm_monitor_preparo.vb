@@ -320,18 +320,14 @@ Public Class frm_monitor_preparo
                 ' tempo_de_preparo is read as text and converted to whole minutes.
                 Dim wTempoPreparo As Integer = drProdutos.GetString(7)
                 Dim wImpresso As String = drProdutos.GetString(8)
-                ' The deadline and the current time are compared as full dates, so a deadline that
-                ' falls after midnight is not taken for one earlier in the day.
-                Dim wHorarioLctoSozinho As Date = whorario_lcto
                 ' The deadline is the launch time plus produto.tempo_de_preparo in minutes, e.g.
-                ' 12:40:00 plus 25 gives 13:05:00.
-                Dim wTempoTeste As Date = wHorarioLctoSozinho.AddMinutes(wTempoPreparo)
-                Dim DateTime2Value As DateTime = Now
-                Dim DateTime1Value As Date = wTempoTeste
+                ' 12:40:00 plus 25 gives 13:05:00. It and the current time are compared as full
+                ' dates, so a deadline that falls after midnight is not taken for one earlier in the day.
+                Dim wTempoTeste As Date = whorario_lcto.AddMinutes(wTempoPreparo)
                 Dim wDifSeg As Integer
                 ' Subtracting two Date values gives a TimeSpan. Its TotalSeconds is a Double, and
                 ' storing it in an Integer rounds to the whole second.
-                wDifSeg = (DateTime1Value - DateTime2Value).TotalSeconds  'para capturar o tempo total em segundos
+                wDifSeg = (wTempoTeste - Now).TotalSeconds  'para capturar o tempo total em segundos
                 ' From here on wDifSeg holds only the size of the gap, so the text shows how far the
                 ' deadline is without telling early from late; the row colour set after the loop
                 ' carries that. The Else branch below runs only when the gap is exactly zero.
@@ -437,7 +433,7 @@ Public Class frm_monitor_preparo
             If dbg_produtos.Rows(wContador).Cells(0).Value <> "" Then
                 Dim wImpresso As String = dbg_produtos.Rows(wContador).Cells(9).Value
                 Dim wMensagemTemp As String = dbg_produtos.Rows(wContador).Cells(4).Value
-                Dim whorario_lcto As Date = CDate(dbg_produtos.Rows(wContador).Cells(3).Value)
+                Dim whorario_lcto As Date = dbg_produtos.Rows(wContador).Cells(3).Value
                 Dim wTempoTeste As Date = whorario_lcto.AddMinutes(dbg_produtos.Rows(wContador).Cells(8).Value)
                 Dim wHoraAtual As Date = Now
                 ' The rules run in order and later ones overwrite earlier ones. A waiting item is
