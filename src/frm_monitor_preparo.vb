@@ -160,8 +160,7 @@ Public Class frm_monitor_preparo
                 TB.MoveFirst()
                 While Not TB.EOF
                     Dim wHoraMesa As String
-                    Dim variavellistview1 = New ListView
-                    Dim ListView1 = variavellistview1
+                    Dim ListView1 As New ListView
                     AddHandler ListView1.Click, AddressOf ListView1_Click
                     ListView1.Size = New Size(250, 268)
                     ListView1.Columns.Add("", 247, HorizontalAlignment.Left)
