@@ -47,8 +47,6 @@ Public Class frm_monitor_preparo
         Mostrar_Produtos_Grid()
         Dimensionar()
         dbg_produtos.ColumnHeadersDefaultCellStyle.Font = New Font("Arial", 20, FontStyle.Bold)
-        dbg_produtos.ColumnHeadersDefaultCellStyle.Font = New Font("Arial", 20, FontStyle.Bold)
-        dbg_produtos.ColumnHeadersDefaultCellStyle.Font = New Font("Arial", 20, FontStyle.Bold)
     End Sub
     ''' <summary>
     ''' This is the hand-over ticket printed on finish. It reads wMesa, wProduto, wObservacaoProduto
