@@ -220,8 +220,8 @@ Public Class frm_monitor_preparo
         End If
     End Sub
     Private Sub ListView1_Click(sender As Object, e As EventArgs)
-        Dim teste = DirectCast(sender, ListView)
-        txt_referencia.Text = teste.Name
+        Dim listaMesa = DirectCast(sender, ListView)
+        txt_referencia.Text = listaMesa.Name
         bt_finalizar.Enabled = True
     End Sub
     Private Sub bt_finalizar_Click(sender As Object, e As EventArgs) Handles bt_finalizar.Click, Button2.Click
