@@ -319,7 +319,7 @@ Public Class frm_monitor_preparo
                 Dim wImpresso As String = drProdutos.GetString(8)
                 ' The deadline is the launch time plus produto.tempo_de_preparo in minutes, e.g.
                 ' 12:40:00 plus 25 gives 13:05:00. It and the current time are compared as full
-                ' dates, so a deadline that falls after midnight is not taken for one earlier in the day.
+                ' dates, so a deadline after midnight is not taken for one earlier in the day.
                 Dim wTempoTeste As Date = whorario_lcto.AddMinutes(wTempoPreparo)
                 Dim wDifSeg As Integer
                 ' Subtracting two Date values gives a TimeSpan. Its TotalSeconds is a Double, and
